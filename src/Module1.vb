@@ -82,4 +82,25 @@ Module Module1
 
     Public HimokuHenko = 0                          '項目番号を格納する変数
 
+    ''' <summary>
+    ''' 実行ファイルの横の himoku.csv を himoku と himokuSu に読み込む（2項目以上の行を数える）
+    ''' </summary>
+    Public Sub HimokuYomikomi()
+        himokuSu = 0
+        For Each line As String In File.ReadAllLines(Path.Combine(exePath, "himoku.csv"))
+            Dim parts As String() = line.Split(","c)
+            If parts.Length > 1 Then
+                himoku(himokuSu, 0) = parts(0)
+                himoku(himokuSu, 1) = parts(1)
+                himokuSu += 1
+            End If
+        Next
+    End Sub
+
+    <STAThread>
+    Public Sub Main()
+        HimokuYomikomi()
+        Application.Run(New Form3())
+    End Sub
+
 End Module
