@@ -8,9 +8,8 @@ Public Class Form3
     Public gyo As Integer = 0
     Private Sub Form3_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
-        ' The image is loaded relative to the current directory and shared by all three pages.
-        ' FromFile throws if it is missing.
-        Dim pic1 As Image = Image.FromFile("Back1.jpg")
+        ' The image beside the exe is shared by all three pages. FromFile throws if it is missing.
+        Dim pic1 As Image = Image.FromFile(Path.Combine(Application.StartupPath, "Back1.jpg"))
         TabPage1.BackgroundImage = pic1
         TabPage2.BackgroundImage = pic1
         TabPage3.BackgroundImage = pic1
@@ -157,8 +156,7 @@ Public Class Form3
 
         If ListBox31.SelectedItem IsNot Nothing Then
             filaname = ListBox31.SelectedItem.ToString()
-            ' The path is relative, so it resolves against the process's current directory.
-            Dim lines As String() = File.ReadAllLines("Data/" & filaname & ".csv")
+            Dim lines As String() = File.ReadAllLines(Path.Combine(Application.StartupPath, "Data", filaname & ".csv"))
             DataSu = lines.Length
             Dim cls() As String
             Dim rowi As Integer = 0
@@ -328,25 +326,29 @@ Public Class Form3
                     DataGridView33.Rows.Add()
                     DataGridView33.Rows(GyoR + 3).Cells(0).Value = "       " & koumoku
                     DataGridView33.Rows(GyoR + 3).Cells(1).Value = wb1
-                    DataGridView33.Rows(GyoR + 3).Cells(2).Value = $"{wb1 / wb0 * 100:0.0}%"
-                    Dim hanb As Double = wb1 / wb0 * 40   'ลดทอนลงเท่าไหร่
-                    If hanb > 0 And hanb < 1 Then hanb = 1
-                    Dim hanbInt As Integer = Convert.ToInt32(hanb) 'double→int
-                    '半角文字の棒グラフ表示
-                    Dim repeatWa1 As String = New String("█"c, hanbInt)
-                    DataGridView33.Rows(GyoR + 3).Cells(3).Value = repeatWa1
-                    '実行
-                    '書き込みを別の変数に分離
-                    Dim cell = DataGridView33.Rows(GyoR + 3).Cells(3)
-                    cell.Value = repeatWa1
-                    cell.Style.Font = New Font("Arial Black", 10, FontStyle.Regular)
-                    '行ごとに色の変更
-                    Dim random As New Random()
-                    Dim randomColor As Color
-                    Do
-                        randomColor = Color.FromArgb(random.Next(256), random.Next(256), random.Next(256))
-                    Loop Until randomColor <> Color.White
-                    DataGridView33.Rows(GyoR + 3).Cells(3).Style.ForeColor = randomColor
+                    ' With no income the total is 0, so no share or bar is shown; a negative share
+                    ' (after a deficit carry-over) gets no bar.
+                    If wb0 <> 0 Then
+                        DataGridView33.Rows(GyoR + 3).Cells(2).Value = $"{wb1 / wb0 * 100:0.0}%"
+                        Dim hanb As Double = wb1 / wb0 * 40   'ลดทอนลงเท่าไหร่
+                        If hanb > 0 And hanb < 1 Then hanb = 1
+                        Dim hanbInt As Integer = Math.Max(0, Convert.ToInt32(hanb)) 'double→int
+                        '半角文字の棒グラフ表示
+                        Dim repeatWa1 As String = New String("█"c, hanbInt)
+                        DataGridView33.Rows(GyoR + 3).Cells(3).Value = repeatWa1
+                        '実行
+                        '書き込みを別の変数に分離
+                        Dim cell = DataGridView33.Rows(GyoR + 3).Cells(3)
+                        cell.Value = repeatWa1
+                        cell.Style.Font = New Font("Arial Black", 10, FontStyle.Regular)
+                        '行ごとに色の変更
+                        Dim random As New Random()
+                        Dim randomColor As Color
+                        Do
+                            randomColor = Color.FromArgb(random.Next(256), random.Next(256), random.Next(256))
+                        Loop Until randomColor <> Color.White
+                        DataGridView33.Rows(GyoR + 3).Cells(3).Style.ForeColor = randomColor
+                    End If
                     'DataGridView33の次の行
                     GyoR += 1
                 End If
@@ -356,19 +358,22 @@ Public Class Form3
             DataGridView33.Rows(GyoR + 3).Cells(0).Value = "       前月繰越"
             DataGridView33.Rows(GyoR + 3).Cells(1).Value = DataGridView31.Rows(0).Cells(2).Value
             ' Carry-over is the amount on the month file's first line, shown as a share of the
-            ' income total, with a fixed LightSkyBlue bar.
-            DataGridView33.Rows(GyoR + 3).Cells(2).Value = $"{DataGridView31.Rows(0).Cells(2).Value / wb0 * 100:0.0}%"
-            Dim hanbZen As Double = DataGridView31.Rows(0).Cells(2).Value / wb0 * 40
-            If hanbZen > 0 And hanbZen < 1 Then hanbZen = 1
-            Dim hInt As Integer = Convert.ToInt32(hanbZen)  'double→int
-            Dim repeatwb1 As String = New String("█"c, hInt)
-            DataGridView33.Rows(GyoR + 3).Cells(3).Value = repeatwb1
-            '実行
-            '書き込みを別の変数に分離
-            Dim cell1 = DataGridView33.Rows(GyoR + 3).Cells(3)
-            cell1.Value = repeatwb1
-            cell1.Style.Font = New Font("Arial Black", 10, FontStyle.Regular)
-            DataGridView33.Rows(GyoR + 3).Cells(3).Style.ForeColor = Color.LightSkyBlue
+            ' income total, with a fixed LightSkyBlue bar; none when the income total is 0, and
+            ' no bar for a negative share.
+            If wb0 <> 0 Then
+                DataGridView33.Rows(GyoR + 3).Cells(2).Value = $"{DataGridView31.Rows(0).Cells(2).Value / wb0 * 100:0.0}%"
+                Dim hanbZen As Double = DataGridView31.Rows(0).Cells(2).Value / wb0 * 40
+                If hanbZen > 0 And hanbZen < 1 Then hanbZen = 1
+                Dim hInt As Integer = Math.Max(0, Convert.ToInt32(hanbZen))  'double→int
+                Dim repeatwb1 As String = New String("█"c, hInt)
+                DataGridView33.Rows(GyoR + 3).Cells(3).Value = repeatwb1
+                '実行
+                '書き込みを別の変数に分離
+                Dim cell1 = DataGridView33.Rows(GyoR + 3).Cells(3)
+                cell1.Value = repeatwb1
+                cell1.Style.Font = New Font("Arial Black", 10, FontStyle.Regular)
+                DataGridView33.Rows(GyoR + 3).Cells(3).Style.ForeColor = Color.LightSkyBlue
+            End If
 
             '収入合計
             DataGridView33.Rows(GyoR + 4).Cells(1).Value = wb0
@@ -571,7 +576,7 @@ Public Class Form3
         For Each item1 In ListBox41.Items
             Dim data2 As String = item1.ToString()
             'CSVファイルを読込//「1行を だ・て・い・ぜ・い,+-,金額,」に分割し、行列番号に格納
-            Dim lines As String() = System.IO.File.ReadAllLines(data2)
+            Dim lines As String() = System.IO.File.ReadAllLines(Path.Combine(Application.StartupPath, data2))
             DataSu = lines.Length
             Dim cls() As String
             Dim rowi As Integer = 0
@@ -705,12 +710,10 @@ Public Class Form3
         Next
 
         '行見出しの背景（太字）
-        colum1 = DataGridView41.Columns.Count
+        colum1 = DataGridView41.Rows.Count
         Dim boldFont As New Font(DataGridView41.DefaultCellStyle.Font, FontStyle.Bold)
         Try
-            ' With 14 columns this bolds rows 0 to 19. When the table is shorter, the index error
-            ' ends the loop and is swallowed.
-            For i As Integer = 0 To colum1 + 5
+            For i As Integer = 0 To colum1 - 1
                 DataGridView41.Rows(i).Cells(0).Style.Font = boldFont
             Next
         Catch ex As Exception
@@ -830,6 +833,7 @@ Public Class Form3
             For Each filePath As String In Directory.GetFiles(dataFolderPath)
                 Dim fileNameWithoutExtension As String = Path.GetFileNameWithoutExtension(filePath)
                 Dim fileName As String = Path.GetFileName(filePath)
+                If fileName = "Zandaka.csv" Then Continue For
 
                 ComboBox1.Items.Add(fileNameWithoutExtension)
                 ComboBox2.Items.Add(fileNameWithoutExtension)
@@ -913,6 +917,7 @@ Public Class Form3
         For Each filePath In Directory.GetFiles(dataFolderPath, "*.csv")
 
             Dim year As String = Path.GetFileNameWithoutExtension(filePath)
+            If Path.GetFileName(filePath) = "Zandaka.csv" Then Continue For
 
             Using stream As New StreamReader(filePath)
 

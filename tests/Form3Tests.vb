@@ -22,6 +22,7 @@ Module Form3Tests
         Run("start: Sub Main loads himoku.csv and opens Form3 listing months newest first and each year once", AddressOf StartsFromMain)
         Run("start: without a Data folder the message shows and nothing is listed", AddressOf StartWithoutDataFolder)
         Run("monthly totals: sums, shares and bars per category, totals, carry-over and balance", AddressOf MonthlyTotals)
+        Run("monthly totals: a month with no income or a negative carry-over still shows", AddressOf MonthlyTotalsNoIncomeOrDeficit)
         Run("monthly CSV: Shift-JIS file in Documents with the grid's figures; none without a month", AddressOf MonthlyCsv)
         Run("yearly totals: months in their columns, 合計金額 sums them, other years left out", AddressOf YearlyTotals)
         Run("yearly CSV: file with header row; none without a year", AddressOf YearlyCsv)
@@ -119,6 +120,16 @@ Module Form3Tests
         Assert.Equal({"娯楽費", "-"}, {himoku(2, 0), himoku(2, 1)})
         Assert.Equal({"2024-03", "2024-01", "2023-12"}, months)
         Assert.Equal({"2024", "2023"}, years)
+
+        ' 別のフォルダから起動しても背景画像と月の一覧は実行ファイルの横から読む
+        Directory.SetCurrentDirectory(Path.GetTempPath())
+        Try
+            Dim f = Open()
+            Assert.NotNull(f.TabPage1.BackgroundImage)
+            Assert.Equal({"2024-03", "2024-01", "2023-12"}, f.ListBox31.Items.Cast(Of String)().ToArray())
+        Finally
+            Directory.SetCurrentDirectory(AppDomain.CurrentDomain.BaseDirectory)
+        End Try
     End Sub
 
     Private Sub StartWithoutDataFolder()
@@ -157,6 +168,34 @@ Module Form3Tests
         Assert.True(Row(g, "支出合計").Index < Row(g, "収　　入").Index)
         Assert.True(Row(g, "臨時収入").Index < Row(g, "前月繰越").Index)
         Assert.True(Row(g, "収入合計").Index < Row(g, "残　　高").Index)
+    End Sub
+
+    Private Sub MonthlyTotalsNoIncomeOrDeficit()
+        Dim files = {"Data/2022-01.csv", "Data/2022-02.csv", "Data/2022-03.csv"}
+        File.WriteAllText(files(0), "1,土,前月繰越,,+,0," & vbLf & "3,月,食費,パン,-,500," & vbLf)
+        File.WriteAllText(files(1), "1,火,前月繰越,,+,-3000," & vbLf & "25,金,給料,2月分,+,100000," & vbLf)
+        File.WriteAllText(files(2), "1,火,前月繰越,,+,-3000," & vbLf & "25,金,給料,3月分,+,1000," & vbLf)
+        Try
+            Dim f = Open()
+            Dim g = f.DataGridView33
+            ' 収入合計が 0: 割合と棒は出さない
+            f.ListBox31.SelectedItem = "2022-01"
+            AssertShare(g, "食費", "100.0%", 40)
+            AssertAmounts(g, "給料", 1, 0)
+            Assert.Null(Row(g, "給料").Cells(2).Value)
+            Assert.Null(Row(g, "前月繰越").Cells(3).Value)
+            AssertAmounts(g, "収入合計", 1, 0)
+            AssertAmounts(g, "残　　高", 1, -500)
+            ' 前月繰越がマイナス: 負の割合には棒を出さない
+            f.ListBox31.SelectedItem = "2022-02"
+            AssertShare(g, "前月繰越", "-3.1%", 0)
+            AssertAmounts(g, "残　　高", 1, 97000)
+            f.ListBox31.SelectedItem = "2022-03"
+            AssertShare(g, "給料", "-50.0%", 0)
+            AssertAmounts(g, "残　　高", 1, -2000)
+        Finally
+            Array.ForEach(files, AddressOf File.Delete)
+        End Try
     End Sub
 
     Private Sub MonthlyCsv()
