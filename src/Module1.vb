@@ -1,7 +1,4 @@
 Imports System.IO
-Imports System.Reflection.Emit
-Imports System.Runtime.Intrinsics.X86
-Imports System.Text.Encoding
 Module Module1
     Public Zandaka As Integer                       ''今回残高
     Public GenZandaka As Integer                    ''前回残高
