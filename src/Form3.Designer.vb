@@ -32,7 +32,7 @@ Partial Class Form3
         Dim DataGridViewCellStyle7 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle()
         Dim DataGridViewCellStyle8 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle()
         Dim DataGridViewCellStyle9 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle()
-        Dim ComponentResourceManager As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(Form3))
+        Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(Form3))
         Dim DataGridViewCellStyle10 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle()
         Dim DataGridViewCellStyle11 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle()
         Dim DataGridViewCellStyle12 As System.Windows.Forms.DataGridViewCellStyle = New System.Windows.Forms.DataGridViewCellStyle()
@@ -272,7 +272,7 @@ Partial Class Form3
         ' PictureBox1
         ' 
         PictureBox1.BackColor = Color.Gainsboro
-        PictureBox1.BackgroundImage = CType(ComponentResourceManager.GetObject("PictureBox1.BackgroundImage"), Image)
+        PictureBox1.BackgroundImage = CType(resources.GetObject("PictureBox1.BackgroundImage"), Image)
         PictureBox1.BackgroundImageLayout = ImageLayout.Center
         PictureBox1.Location = New Point(53, 41)
         PictureBox1.Name = "PictureBox1"
@@ -296,7 +296,7 @@ Partial Class Form3
         ' TabPage2
         ' 
         TabPage2.BackColor = Color.Transparent
-        TabPage2.BackgroundImage = CType(ComponentResourceManager.GetObject("TabPage2.BackgroundImage"), Image)
+        TabPage2.BackgroundImage = CType(resources.GetObject("TabPage2.BackgroundImage"), Image)
         TabPage2.BackgroundImageLayout = ImageLayout.Stretch
         TabPage2.Controls.Add(Button3)
         TabPage2.Controls.Add(DataGridView42)
@@ -389,7 +389,7 @@ Partial Class Form3
         ' PictureBox2
         ' 
         PictureBox2.BackColor = Color.Gainsboro
-        PictureBox2.BackgroundImage = CType(ComponentResourceManager.GetObject("PictureBox2.BackgroundImage"), Image)
+        PictureBox2.BackgroundImage = CType(resources.GetObject("PictureBox2.BackgroundImage"), Image)
         PictureBox2.BackgroundImageLayout = ImageLayout.Center
         PictureBox2.Location = New Point(38, 35)
         PictureBox2.Name = "PictureBox2"
@@ -476,7 +476,7 @@ Partial Class Form3
         ' TabPage3
         ' 
         TabPage3.BackColor = Color.Transparent
-        TabPage3.BackgroundImage = CType(ComponentResourceManager.GetObject("TabPage3.BackgroundImage"), Image)
+        TabPage3.BackgroundImage = CType(resources.GetObject("TabPage3.BackgroundImage"), Image)
         TabPage3.BackgroundImageLayout = ImageLayout.Stretch
         TabPage3.Controls.Add(Label65)
         TabPage3.Controls.Add(Label64)
@@ -797,12 +797,12 @@ Partial Class Form3
         AutoScaleDimensions = New SizeF(7F, 15F)
         AutoScaleMode = AutoScaleMode.Font
         BackColor = SystemColors.Window
-        BackgroundImage = CType(ComponentResourceManager.GetObject("$this.BackgroundImage"), Image)
+        BackgroundImage = CType(resources.GetObject("$this.BackgroundImage"), Image)
         BackgroundImageLayout = ImageLayout.Stretch
         ClientSize = New Size(955, 577)
         Controls.Add(TabControl1)
         FormBorderStyle = FormBorderStyle.FixedSingle
-        Icon = CType(ComponentResourceManager.GetObject("$this.Icon"), Icon)
+        Icon = CType(resources.GetObject("$this.Icon"), Icon)
         MaximizeBox = False
         Name = "Form3"
         Text = "集計・検索"

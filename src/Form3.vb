@@ -15,8 +15,6 @@ Public Class Form3
         TabPage3.BackgroundImage = pic1
 
         Dim dataFolderPath As String = Path.Combine(Application.StartupPath, "Data")
-        Dim monthListBox As ListBox = DirectCast(TabControl1.TabPages("TabPage1").Controls("ListBox31"), ListBox)
-        Dim yearListBox As ListBox = DirectCast(TabControl1.TabPages("TabPage2").Controls("ListBox32"), ListBox)
         ' Dataフォルダが存在するか確認
         If Directory.Exists(dataFolderPath) Then
             For Each filePath As String In Directory.GetFiles(dataFolderPath)
@@ -28,11 +26,11 @@ Public Class Form3
                 ' ファイル拡張子が".csv"の場合のみ処理
                 If Path.GetExtension(fileName).ToLower() = ".csv" Then
                     ' ファイル名から拡張子を除いた部分をリストボックスに追加
-                    monthListBox.Items.Add(Path.GetFileNameWithoutExtension(fileName))
+                    ListBox31.Items.Add(Path.GetFileNameWithoutExtension(fileName))
                     ' The first four characters of each file name become the year, so every name
                     ' must be at least four characters long. Duplicate years are removed at the
                     ' end of Load.
-                    yearListBox.Items.Add(fileName.Substring(0, 4))
+                    ListBox32.Items.Add(fileName.Substring(0, 4))
                 End If
             Next
         Else
