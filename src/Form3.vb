@@ -149,12 +149,12 @@ Public Class Form3
     Private Sub ListBox31_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ListBox31.SelectedIndexChanged
         '※MsgBoxの時、ListBox.SelectedItem.ToString()を使いListBoxのEnterを選択可
         DataGridView31.Rows.Clear()
-        Dim filaname As String = ""
+        Dim fileName As String = ""
         Dim f1row As Integer
 
         If ListBox31.SelectedItem IsNot Nothing Then
-            filaname = ListBox31.SelectedItem.ToString()
-            Dim lines As String() = File.ReadAllLines(Path.Combine(Application.StartupPath, "Data", filaname & ".csv"))
+            fileName = ListBox31.SelectedItem.ToString()
+            Dim lines As String() = File.ReadAllLines(Path.Combine(Application.StartupPath, "Data", fileName & ".csv"))
             DataSu = lines.Length
             Dim cls() As String
             Dim rowi As Integer = 0
@@ -186,14 +186,14 @@ Public Class Form3
             DataGridView33.Rows.Add()
             'DataGridView33に列追加
             '(2)支出
-            Dim yearr As String = filaname.Substring(0, 4)
+            Dim year As String = fileName.Substring(0, 4)
             ' The title is built from the name's first four and last two characters.
-            Dim monthh As String = filaname.Substring(filaname.Length - 2, 2)
+            Dim month As String = fileName.Substring(fileName.Length - 2, 2)
             DataGridView33.Rows.Add()
             ' 行の幅を広げる
             DataGridView33.Rows(0).Height = 10
 
-            DataGridView33.Rows(1).Cells(0).Value = $" {yearr}年{monthh}月"
+            DataGridView33.Rows(1).Cells(0).Value = $" {year}年{month}月"
             DataGridView33.Rows(1).Cells(0).Style.Font = New Font("游ゴシック", 14, FontStyle.Bold)
             DataGridView33.Rows.Add()
             DataGridView33.Rows(2).Height = 10
@@ -400,8 +400,8 @@ Public Class Form3
             'DataGridView上のデータ読み込み
             Dim documentsPath As String = Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments)
             ' Row 1 holds the title, so the file is named after it without the leading space.
-            Dim filaname As String = DataGridView33.Rows(1).Cells(0).Value.ToString().TrimStart() ' 先頭のスペースを削除
-            Dim filePath As String = Path.Combine(documentsPath, filaname & "月間集計.csv")
+            Dim fileName As String = DataGridView33.Rows(1).Cells(0).Value.ToString().TrimStart() ' 先頭のスペースを削除
+            Dim filePath As String = Path.Combine(documentsPath, fileName & "月間集計.csv")
             ' An existing file of the same name is overwritten.
             Using writer As New StreamWriter(filePath, False, Encoding.GetEncoding("Shift-JIS"))
                 '列名
@@ -538,7 +538,7 @@ Public Class Form3
     Private Sub ListBox32_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ListBox32.SelectedIndexChanged
 
         Dim listCount As Integer = 0
-        Dim colum1 As Integer
+        Dim rowCount As Integer
         DataGridView41.Rows.Clear()
         DataGridView41Sakusei()
 
@@ -557,13 +557,13 @@ Public Class Form3
         data = data.TrimStart() '文字列データにあるスペースの排除「年」を確実に排除するため
         '選択された年
         Dim year1 As String = data.Substring(0, 4)
-        Dim memo As String = ""
+        Dim monthFile As String = ""
 
         For Each item As String In ListBox31.Items
             If item.StartsWith(year1) Then
                 listCount += 1
-                memo = "Data/" & item & ".csv"
-                ListBox41.Items.Add(memo)
+                monthFile = "Data/" & item & ".csv"
+                ListBox41.Items.Add(monthFile)
             End If
         Next
 
@@ -708,10 +708,10 @@ Public Class Form3
         Next
 
         '行見出しの背景（太字）
-        colum1 = DataGridView41.Rows.Count
+        rowCount = DataGridView41.Rows.Count
         Dim boldFont As New Font(DataGridView41.DefaultCellStyle.Font, FontStyle.Bold)
         Try
-            For i As Integer = 0 To colum1 - 1
+            For i As Integer = 0 To rowCount - 1
                 DataGridView41.Rows(i).Cells(0).Style.Font = boldFont
             Next
         Catch ex As Exception
@@ -729,10 +729,10 @@ Public Class Form3
             '全てのエンコーディングを登録
             System.Text.Encoding.RegisterProvider(System.Text.CodePagesEncodingProvider.Instance)
             'DataGridView上のデータ読み込み
-            Dim filaname As String = Regex.Replace(DataGridView41.Columns(0).HeaderText, "[^\d]", "")
+            Dim year As String = Regex.Replace(DataGridView41.Columns(0).HeaderText, "[^\d]", "")
             Dim documentsPath As String = Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments)
-            Dim filaname2 As String = filaname & "年 年間集計.csv"
-            Dim filePath As String = Path.Combine(documentsPath, filaname2)
+            Dim fileName As String = year & "年 年間集計.csv"
+            Dim filePath As String = Path.Combine(documentsPath, fileName)
             ' Amounts are written from the raw values, without the display format's separators, so
             ' no extra commas split the fields.
             Using writer As New StreamWriter(filePath, False, Encoding.GetEncoding("Shift-JIS"))
@@ -898,23 +898,23 @@ Public Class Form3
         Label64.Text = "　　　円"
         Label65.Text = "　　　円"
 
-        Dim zengetu As Integer = 0
+        Dim hitCount As Integer = 0
         Dim dataFolderPath As String = Path.Combine(Application.StartupPath, "Data")
-        Dim command As String = TextBox51.Text
+        Dim keyword As String = TextBox51.Text
 
 
         '(DataGridView51)内容の中のCOMANDを含む行を表示
         DataGridView51.Rows.Clear()
-        Dim yearMonth As Integer
-        Dim rowMax As Double
-        Dim rowMin As Integer
+        Dim maxAmount As Integer
+        Dim average As Double
+        Dim minAmount As Integer
         Dim maxRows As IEnumerable(Of DataGridViewRow)
         Dim minRows As IEnumerable(Of DataGridViewRow)
         Dim rowKin As IEnumerable(Of DataGridViewRow)
 
         For Each filePath In Directory.GetFiles(dataFolderPath, "*.csv")
 
-            Dim year As String = Path.GetFileNameWithoutExtension(filePath)
+            Dim yearMonth As String = Path.GetFileNameWithoutExtension(filePath)
             If Path.GetFileName(filePath) = "Zandaka.csv" Then Continue For
 
             Using stream As New StreamReader(filePath)
@@ -924,14 +924,14 @@ Public Class Form3
 
                     ' This is a case-sensitive substring match on the whole raw line, so a keyword
                     ' can match any field, including the amount or the day.
-                    If line.Contains(command) Then
+                    If line.Contains(keyword) Then
                         Dim rowData As String() = line.Split(","c)
                         ' The file name without extension goes in front as column 0, and the
                         ' line's fields fill columns 1 to 7. A line with more than seven fields
                         ' would not fit the eight columns.
-                        Dim rowArray As String() = New String() {year}.Concat(rowData).ToArray()
+                        Dim rowArray As String() = New String() {yearMonth}.Concat(rowData).ToArray()
                         DataGridView51.Rows.Add(rowArray)
-                        zengetu += 1
+                        hitCount += 1
 
                     End If
 
@@ -941,8 +941,8 @@ Public Class Form3
 
 
         '入力した語尾が見当たらないならば終了
-        If zengetu = 0 Then
-            MessageBox.Show("「" & command & "」に該当するデータは見つかりませんでした。" & vbCrLf &
+        If hitCount = 0 Then
+            MessageBox.Show("「" & keyword & "」に該当するデータは見つかりませんでした。" & vbCrLf &
                "別の検索ワードで検索してみてください。")
             Exit Sub
         End If
@@ -976,10 +976,10 @@ Public Class Form3
 
         '行数の取得
         If DataGridView51.Rows.Count = 0 Then
-            MessageBox.Show("「" & command & "」に該当するデータは見つかりませんでした。" & vbCrLf &
+            MessageBox.Show("「" & keyword & "」に該当するデータは見つかりませんでした。" & vbCrLf &
               "別の検索ワードで検索してみてください。")
         ElseIf DataGridView51.Rows.Count = 1 AndAlso DataGridView51.Rows(0).IsNewRow Then
-            MessageBox.Show("「" & command & "」に該当するデータは見つかりませんでした。" & vbCrLf &
+            MessageBox.Show("「" & keyword & "」に該当するデータは見つかりませんでした。" & vbCrLf &
               "別の検索ワードで検索してみてください。")
         Else
 
@@ -1031,32 +1031,32 @@ Public Class Form3
             Next
             Label62.Text = sum1.ToString("#,##0") & "円"
             ' Holds the highest amount; the empty case exits just below.
-            yearMonth = 0
+            maxAmount = 0
             maxRows = DataGridView51.Rows.Cast(Of DataGridViewRow)() _
                 .Where(Function(row) Not row.IsNewRow AndAlso IsNumeric(row.Cells(6).Value))
 
             If maxRows.Any() Then
-                yearMonth = maxRows.Max(Function(row) Convert.ToInt32(row.Cells(6).Value))
+                maxAmount = maxRows.Max(Function(row) Convert.ToInt32(row.Cells(6).Value))
             Else
-                MessageBox.Show("「" & command & "」に該当するデータは見つかりませんでした。" & vbCrLf &
+                MessageBox.Show("「" & keyword & "」に該当するデータは見つかりませんでした。" & vbCrLf &
                     "別の検索ワードで検索してみてください。")
                 Exit Sub
             End If
 
 
-            Label63.Text = yearMonth.ToString("#,##0") & "円"
+            Label63.Text = maxAmount.ToString("#,##0") & "円"
 
             minRows = DataGridView51.Rows.Cast(Of DataGridViewRow)() _
               .Where(Function(row) Not row.IsNewRow AndAlso IsNumeric(row.Cells(6).Value))
-            rowMin = minRows.Min(Function(row) Convert.ToInt32(row.Cells(6).Value))
-            Label64.Text = rowMin.ToString("#,##0") & "円"
+            minAmount = minRows.Min(Function(row) Convert.ToInt32(row.Cells(6).Value))
+            Label64.Text = minAmount.ToString("#,##0") & "円"
 
             rowKin = DataGridView51.Rows.Cast(Of DataGridViewRow)() _
               .Where(Function(row) Not row.IsNewRow AndAlso IsNumeric(row.Cells(6).Value))
-            rowMax = rowKin.Average(Function(row) Convert.ToDouble(row.Cells(6).Value))
+            average = rowKin.Average(Function(row) Convert.ToDouble(row.Cells(6).Value))
             ' The average is a Double rounded by the format. Amounts 1,000, 1,000 and 2,001 show
             ' as 1,334.
-            Label65.Text = rowMax.ToString("#,##0") & "円"
+            Label65.Text = average.ToString("#,##0") & "円"
 
         End If
     End Sub
