@@ -185,7 +185,7 @@ Public Class Form3
             '2で金額表示の列にタイトル表示し，3で罫線表示のため一行空白
             DataGridView33.Rows.Add()
             'DataGridView33に列追加
-            '(2)支出
+            '支出
             Dim year As String = fileName.Substring(0, 4)
             ' The title is built from the name's first four and last two characters.
             Dim month As String = fileName.Substring(fileName.Length - 2, 2)
@@ -206,14 +206,14 @@ Public Class Form3
             f1row = DataGridView31.Rows.Cast(Of DataGridViewRow)().Count(Function(row) Not row.IsNewRow)
 
             'DataGridView31Row所得
-            '(9)合計(金額)用変数a
+            '合計(金額)用変数a
             Dim wa0 As Integer = 0
-            '(9)合計(金額)用変数b
+            '合計(金額)用変数b
             Dim wb0 As Integer = 0
-            '(9)合計(金額)用変数c
+            '合計(金額)用変数c
             Dim wc0 As Integer = 0
 
-            '(9)合計(金額)
+            '合計(金額)
             For i As Integer = 0 To f1row - 1
                 If DataGridView31.Rows(i).Cells(1).Value = "-" Then
                     wa0 += DataGridView31.Rows(i).Cells(2).Value   '総額
@@ -224,15 +224,15 @@ Public Class Form3
             gyo = 4 '支出タイトルの行数で4
             Dim x As Integer
             For x = 0 To himokuSu - 1
-                '(10)支出明細 項目
-                '(11)金額クリア （-のもの）
+                '支出明細 項目
+                '金額クリア （-のもの）
                 Dim wa1 As Integer = 0
-                '(10a)項目 himoku(x, 0)
+                '項目 himoku(x, 0)
                 Dim koumoku As Object = himoku(x, 0)
                 'kubun  himoku(x, 1)
                 Dim kubun As Object = himoku(x, 1)
 
-                '(11)金額集計
+                '金額集計
                 If kubun <> "+" Then
                     For i As Integer = 0 To f1row - 1
                         'DataGridView31の項目：koumoku と）金額の項目が：kubunの場合
@@ -243,7 +243,7 @@ Public Class Form3
                     ' A category that is not "+" but is not exactly "-" with a non-empty name gets
                     ' no row and is counted in wc0 instead.
                     If kubun = "-" And Not String.IsNullOrEmpty(koumoku) Then '項目が空欄（null）でなければ
-                        '(12)出力 支出
+                        '出力 支出
                         DataGridView33.Rows.Add()
                         DataGridView33.Rows(gyo).Cells(0).Value = "       " & koumoku
                         DataGridView33.Rows(gyo).Cells(1).Value = wa1
@@ -261,10 +261,6 @@ Public Class Form3
                             '半角文字の棒グラフ表示
                             Dim repeatWa1 As String = New String("█"c, hanbInt)
 
-                            DataGridView33.Rows(gyo).Cells(3).Value = repeatWa1
-
-                            '実行
-                            ' 書き込みを別の変数に分離
                             Dim cell = DataGridView33.Rows(gyo).Cells(3)
                             cell.Value = repeatWa1
                             cell.Style.Font = New Font("Arial Black", 10, FontStyle.Regular)
@@ -296,10 +292,10 @@ Public Class Form3
             DataGridView33.Rows(x).Cells(0).Style.Font = New Font("游ゴシック", 12, FontStyle.Bold)
             HimokuMinus = x
             Dim GyoR As Integer = x
-            '(15)一行空白
+            '一行空白
             DataGridView33.Rows(GyoR + 2).Cells(0).Value = "　収　　入"
             DataGridView33.Rows(GyoR + 2).Cells(0).Style.Font = New Font("游ゴシック", 12, FontStyle.Bold)
-            '(12)収入 DataGridView31
+            '収入 DataGridView31
             For i As Integer = 0 To f1row - 1
 
                 If DataGridView31.Rows(i).Cells(1).Value = "+" Then
@@ -333,9 +329,6 @@ Public Class Form3
                         Dim hanbInt As Integer = Math.Max(0, Convert.ToInt32(hanb)) 'double→int
                         '半角文字の棒グラフ表示
                         Dim repeatWa1 As String = New String("█"c, hanbInt)
-                        DataGridView33.Rows(GyoR + 3).Cells(3).Value = repeatWa1
-                        '実行
-                        '書き込みを別の変数に分離
                         Dim cell = DataGridView33.Rows(GyoR + 3).Cells(3)
                         cell.Value = repeatWa1
                         cell.Style.Font = New Font("Arial Black", 10, FontStyle.Regular)
@@ -352,7 +345,7 @@ Public Class Form3
                 End If
             Next
 
-            '前月繰越  '年月(44-1-20)にて
+            '前月繰越
             DataGridView33.Rows(GyoR + 3).Cells(0).Value = "       前月繰越"
             DataGridView33.Rows(GyoR + 3).Cells(1).Value = DataGridView31.Rows(0).Cells(2).Value
             ' Carry-over is the amount on the month file's first line, shown as a share of the
@@ -364,9 +357,6 @@ Public Class Form3
                 If hanbZen > 0 And hanbZen < 1 Then hanbZen = 1
                 Dim hInt As Integer = Math.Max(0, Convert.ToInt32(hanbZen))  'double→int
                 Dim repeatwb1 As String = New String("█"c, hInt)
-                DataGridView33.Rows(GyoR + 3).Cells(3).Value = repeatwb1
-                '実行
-                '書き込みを別の変数に分離
                 Dim cell1 = DataGridView33.Rows(GyoR + 3).Cells(3)
                 cell1.Value = repeatwb1
                 cell1.Style.Font = New Font("Arial Black", 10, FontStyle.Regular)
@@ -377,7 +367,7 @@ Public Class Form3
             DataGridView33.Rows(GyoR + 4).Cells(1).Value = wb0
             DataGridView33.Rows(GyoR + 4).Cells(0).Value = "　収入合計"
             DataGridView33.Rows(GyoR + 4).Cells(0).Style.Font = New Font("游ゴシック", 12, FontStyle.Bold)
-            '(14)残高
+            '残高
             DataGridView33.Rows(GyoR + 6).Cells(1).Value = wb0 - wa0
             DataGridView33.Rows(GyoR + 6).Cells(0).Value = "　残　　高"
             DataGridView33.Rows(GyoR + 6).Cells(0).Style.Font = New Font("游ゴシック", 12, FontStyle.Bold)
@@ -537,7 +527,6 @@ Public Class Form3
     End Sub
     Private Sub ListBox32_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ListBox32.SelectedIndexChanged
 
-        Dim listCount As Integer = 0
         Dim rowCount As Integer
         DataGridView41.Rows.Clear()
         DataGridView41Sakusei()
@@ -553,7 +542,6 @@ Public Class Form3
         DataGridView41.Columns(0).HeaderText = data
         '参照リスト件数作成(ListBox41)
         ListBox41.Items.Clear()
-        listCount = 0
         data = data.TrimStart() '文字列データにあるスペースの排除「年」を確実に排除するため
         '選択された年
         Dim year1 As String = data.Substring(0, 4)
@@ -561,7 +549,6 @@ Public Class Form3
 
         For Each item As String In ListBox31.Items
             If item.StartsWith(year1) Then
-                listCount += 1
                 monthFile = "Data/" & item & ".csv"
                 ListBox41.Items.Add(monthFile)
             End If
@@ -881,7 +868,6 @@ Public Class Form3
     End Sub
 
     Private Sub Button8_Click(sender As Object, e As EventArgs) Handles Button8.Click
-        '17-1
         If TextBox51.Text = "" Then
             MessageBox.Show("検索ワードが入っていません")
             Exit Sub
@@ -903,7 +889,7 @@ Public Class Form3
         Dim keyword As String = TextBox51.Text
 
 
-        '(DataGridView51)内容の中のCOMANDを含む行を表示
+        '(DataGridView51)内容の中の検索ワードを含む行を表示
         DataGridView51.Rows.Clear()
         Dim maxAmount As Integer
         Dim average As Double
